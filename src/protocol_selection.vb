@@ -20,7 +20,7 @@ Public Shared instanceName As String
         Dim myCounter As New PerformanceCounter()
         Dim myPCC As PerformanceCounterCategory
         Dim myCounter2 As New PerformanceCounter()
-        Dim networkCategoryName As String = "Network interface"
+        Dim networkCategoryName As String = "Network Interface"
         myPCC = New PerformanceCounterCategory(networkCategoryName)
 
 

@@ -23,6 +23,15 @@ Module Helpers
         End Try
         Return texts
     End Function
+
+    ''' <summary>Handles window messages until the condition holds or the time runs out.</summary>
+    Sub PumpUntil(ByVal condition As Func(Of Boolean), Optional ByVal milliseconds As Integer = 3000)
+        Dim deadline = Now.AddMilliseconds(milliseconds)
+        Do Until condition() OrElse Now > deadline
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        Loop
+    End Sub
 End Module
 
 ''' <summary>Keeps a registry key's values and puts them back as they were (or removes the key) on Dispose.</summary>
