@@ -30,8 +30,9 @@ Public Class Form1
     Protected Friend frmWarning As warning
 
     <STAThread()> Shared Sub Main()
+        ' The registration window comes first: only its continue button (OK) goes on to counting.
         ' The default instance, since the other windows read and write Form1's members through it.
-        Application.Run(My.Forms.Form1)
+        If New regact().ShowDialog() = DialogResult.OK Then Application.Run(My.Forms.Form1)
     End Sub
 
     Public Sub New()

@@ -162,6 +162,7 @@ Public Class regact
                 If compdatas(regVal, hashData(i)) = multi Then
                     If i = 0 Then
                         MsgBox("trial is expired!" & vbCrLf & "App will now exit", MsgBoxStyle.Critical)
+                        Me.DialogResult = DialogResult.Cancel
                         Exit Function
                     End If
                     Try
