@@ -21,6 +21,7 @@ Public Class Form1
     Public floatWindowVisible As Boolean = False
 
     ' The counters of the chosen connection; their RawValue is the total of bytes so far.
+    Private Const networkCategoryName As String = "Network Interface"
     Private counterIn, counterOut As PerformanceCounter
     Private startIn, startOut As Long
     Protected Friend bytesIn, bytesOut, msCounted As Long
@@ -47,7 +48,7 @@ Public Class Form1
     End Sub
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim names() As String = New PerformanceCounterCategory("Network Interface").GetInstanceNames()
+        Dim names() As String = New PerformanceCounterCategory(networkCategoryName).GetInstanceNames()
         If names.Length = 1 Then
             protocol_selection.instanceName = names(0)
         Else
@@ -58,8 +59,8 @@ Public Class Form1
     End Sub
 
     Protected Friend Sub startCounting(ByVal instanceName As String)
-        counterIn = New PerformanceCounter("Network Interface", "Bytes Received/sec", instanceName, True)
-        counterOut = New PerformanceCounter("Network Interface", "Bytes Sent/sec", instanceName, True)
+        counterIn = New PerformanceCounter(networkCategoryName, "Bytes Received/sec", instanceName, True)
+        counterOut = New PerformanceCounter(networkCategoryName, "Bytes Sent/sec", instanceName, True)
         startIn = counterIn.RawValue
         startOut = counterOut.RawValue
         Timer1.Interval = intTimerInterval
@@ -78,7 +79,7 @@ Public Class Form1
         Dim readable As Boolean
         Try
             ' Mono reads a connection that is gone as 0 instead of failing, so its name is looked up.
-            readable = Array.IndexOf(New PerformanceCounterCategory("Network Interface").GetInstanceNames(), counterIn.InstanceName) >= 0
+            readable = Array.IndexOf(New PerformanceCounterCategory(networkCategoryName).GetInstanceNames(), counterIn.InstanceName) >= 0
             If readable Then
                 bytesIn = counterIn.RawValue - startIn
                 bytesOut = counterOut.RawValue - startOut
