@@ -55,7 +55,7 @@ Public Class Form1
             Dim dlg As New protocol_selection
             dlg.ShowDialog(Me)
         End If
-        startCounting(protocol_selection.instanceName)
+        If protocol_selection.instanceName IsNot Nothing Then startCounting(protocol_selection.instanceName)
     End Sub
 
     Protected Friend Sub startCounting(ByVal instanceName As String)

@@ -47,7 +47,7 @@ Public Shared instanceName As String
 
     Private Sub btnGo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGo.Click
         ' Shared, so the choice outlives this form. The items were added in instanceNames order,
-        ' so the selected index maps straight back to the array.
-        instanceName = instanceNames(comboNet.SelectedIndex)
+        ' so the selected index maps straight back to the array. With no instances nothing is chosen.
+        If comboNet.SelectedIndex >= 0 Then instanceName = instanceNames(comboNet.SelectedIndex)
     End Sub
 End Class

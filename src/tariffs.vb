@@ -59,6 +59,7 @@ Public Class tariffs
         Dim regKeyPath = "SOFTWARE\oblelin\traffic", reg As RegistryKey
         Try
             reg = Registry.CurrentUser.OpenSubKey(regKeyPath, True)
+            If reg IsNot Nothing Then reg.Close()
             reg = Registry.CurrentUser.CreateSubKey(regKeyPath)
             ' Money values are stored as integer hundredths, so 2.5 is saved as 250.
             reg.SetValue("priceInTraffic", CInt(lbInCost.Text * 100))
@@ -74,6 +75,7 @@ Public Class tariffs
             reg.SetValue("intSummWarning", CInt(lbSummWarning.Text * 100))
             reg.SetValue("intShowInterval", CInt(nudShowWarnTime.Value * 10))
             reg.SetValue("intRewarnInterval", CInt(nudRewarnInterval.Value))
+            reg.Close()
         Catch ex As Exception
             Try
                 reg = Registry.CurrentUser.CreateSubKey(regKeyPath)
@@ -90,6 +92,7 @@ Public Class tariffs
                 reg.SetValue("intSummWarning", CInt(lbSummWarning.Text * 100))
                 reg.SetValue("intShowInterval", CInt(nudShowWarnTime.Value * 10))
                 reg.SetValue("intRewarnInterval", CInt(nudRewarnInterval.Value))
+                reg.Close()
             Catch ex2 As Exception
                 MsgBox("Не удается записать настройки.", MsgBoxStyle.Information, Application.ProductName)
                 Exit Function
@@ -107,8 +110,9 @@ Public Class tariffs
 
         Dim DLGERR As Object = "Неправильный параметр"
 
-        ' Only a one-second interval is accepted. Yes resets it to 1.
-        If CInt(lbTimeTarifInterval.Text) <> 1 Then
+        ' Only a one-second interval is accepted. Yes resets it to 1. A box that holds no number is
+        ' left to saveData, which reports it.
+        If IsNumeric(lbTimeTarifInterval.Text) AndAlso CInt(lbTimeTarifInterval.Text) <> 1 Then
             Dim rez = MsgBox("В стадии разработки" + vbCrLf + "Выбран неправильный интервал. Исправить?", MsgBoxStyle.YesNo, DLGERR)
 
             If rez = MsgBoxResult.Yes Then
@@ -119,7 +123,7 @@ Public Class tariffs
         End If
 
         ' A zero threshold turns warnings off on OK; Cancel stops the save.
-        If CDec(lbSummWarning.Text) = 0 Then
+        If IsNumeric(lbSummWarning.Text) AndAlso CDec(lbSummWarning.Text) = 0 Then
             Dim rez = MsgBox("Выбран слишком низкий порог предупреждений. Предупреждения будут отключены.", MsgBoxStyle.OKCancel, DLGERR)
 
             If rez = MsgBoxResult.Ok Then

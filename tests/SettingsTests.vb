@@ -76,6 +76,11 @@ Public Class SettingsTests
             Answering(DialogResult.OK, Sub() ok = t.allChecks())
             Assert.True(ok)
             Assert.False(t.chkAllowWarnings.Checked)
+
+            ' An empty threshold box: OK reports it instead of throwing.
+            t.Show()
+            t.lbSummWarning.Text = ""
+            Assert.StartsWith("Ошибка при применении настроек", Assert.Single(Answering(DialogResult.OK, Sub() t.btnOK.PerformClick())))
         End Using
     End Sub
 End Class
