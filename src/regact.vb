@@ -398,10 +398,7 @@ Public Class regact
         Try
             Dim shl As Object
             shl = CreateObject("WScript.Shell")
-            Dim xyl As Object
-
-            xyl = shl
-            xyl.Run("mailto:support@shareware.example")
+            shl.Run("mailto:support@shareware.example")
         Catch
             MsgBox("Произошла неизвестная ошибка при выполнении команды. Пожалуйста, для получения регистрационной информации отправьте письмо по адресу support@shareware.example", MsgBoxStyle.Information, Application.ProductName)
         End Try
@@ -411,10 +408,7 @@ Public Class regact
         Try
             Dim shl As Object
             shl = CreateObject("WScript.Shell")
-            Dim xyl As Object
-
-            xyl = shl
-            xyl.Run("http://programs.example/programs/")
+            shl.Run("http://programs.example/programs/")
         Catch
             MsgBox("Произошла неизвестная ошибка при выполнении команды. Адрес сайта в интернете: http://programs.example/programs/ (зеркало: http://mirror.example/) ", MsgBoxStyle.Information, Application.ProductName)
         End Try
@@ -424,10 +418,7 @@ Public Class regact
         Try
             Dim shl As Object
             shl = CreateObject("WScript.Shell")
-            Dim xyl As Object
-
-            xyl = shl
-            xyl.Run("iexplore.exe " & Application.StartupPath & "\readme.htm#registration")
+            shl.Run("iexplore.exe " & Application.StartupPath & "\readme.htm#registration")
         Catch
             MsgBox("Произошла неизвестная ошибка при выполнении команды. Адрес сайта в интернете: http://programs.example/programs/ (зеркало: http://mirror.example/) ", MsgBoxStyle.Information, Application.ProductName)
         End Try
