@@ -16,16 +16,10 @@ Public instanceNames() As String
 Public Shared instanceName As String
 
     Private Sub protocol_selection_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ' Set an instance of a counter.
-        Dim myCounter As New PerformanceCounter()
+        ' The connections are the instances of the network counters' category.
         Dim myPCC As PerformanceCounterCategory
-        Dim myCounter2 As New PerformanceCounter()
         Dim networkCategoryName As String = "Network Interface"
         myPCC = New PerformanceCounterCategory(networkCategoryName)
-
-
-        myCounter.CategoryName = networkCategoryName
-        myCounter2.CategoryName = networkCategoryName
 
         Dim i As Integer
 
