@@ -21,7 +21,7 @@ Partial Class about
     Friend WithEvents lbAppVer As System.Windows.Forms.Label
     Friend WithEvents LinkLabel1 As System.Windows.Forms.LinkLabel
     Friend WithEvents lbCprt As System.Windows.Forms.Label
-    Friend WithEvents blnClose As System.Windows.Forms.Button
+    Friend WithEvents btnClose As System.Windows.Forms.Button
 
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
         Me.PictureBox1 = New System.Windows.Forms.PictureBox
@@ -30,7 +30,7 @@ Partial Class about
         Me.lnkAuthor = New System.Windows.Forms.LinkLabel
         Me.LinkLabel1 = New System.Windows.Forms.LinkLabel
         Me.lbCprt = New System.Windows.Forms.Label
-        Me.blnClose = New System.Windows.Forms.Button
+        Me.btnClose = New System.Windows.Forms.Button
         Me.SuspendLayout()
         Me.PictureBox1.Location = New System.Drawing.Point(8, 8)
         Me.PictureBox1.Size = New System.Drawing.Size(48, 48)
@@ -47,14 +47,14 @@ Partial Class about
         Me.lbCprt.Location = New System.Drawing.Point(64, 96)
         Me.lbCprt.Size = New System.Drawing.Size(224, 16)
         Me.lbCprt.Text = "© Автор программы."
-        Me.blnClose.DialogResult = System.Windows.Forms.DialogResult.OK
-        Me.blnClose.Location = New System.Drawing.Point(112, 124)
-        Me.blnClose.Size = New System.Drawing.Size(72, 24)
-        Me.blnClose.Text = "Закрыть"
-        Me.AcceptButton = Me.blnClose
-        Me.CancelButton = Me.blnClose
+        Me.btnClose.DialogResult = System.Windows.Forms.DialogResult.OK
+        Me.btnClose.Location = New System.Drawing.Point(112, 124)
+        Me.btnClose.Size = New System.Drawing.Size(72, 24)
+        Me.btnClose.Text = "Закрыть"
+        Me.AcceptButton = Me.btnClose
+        Me.CancelButton = Me.btnClose
         Me.ClientSize = New System.Drawing.Size(296, 158)
-        Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.PictureBox1, Me.lbAppName, Me.lbAppVer, Me.lnkAuthor, Me.LinkLabel1, Me.lbCprt, Me.blnClose})
+        Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.PictureBox1, Me.lbAppName, Me.lbAppVer, Me.lnkAuthor, Me.LinkLabel1, Me.lbCprt, Me.btnClose})
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
         Me.MaximizeBox = False
         Me.MinimizeBox = False
